@@ -6,7 +6,11 @@ Imports System.Xml
 Public Class frmMain
     Private _invisibleColumnExists As Boolean
     Private ReadOnly _formSize As Size
-    Private Sub AdjustHeaderAlignments(lsv_ As ListView, alignment As HorizontalAlignment)
+    Public Sub New()
+        InitializeComponent()
+        _formSize = Size
+    End Sub
+    Private Sub AdjustHeaderAlignments(lsv As ListView, alignment As HorizontalAlignment)
         For currentColumn As Integer = 0 To lsv.Columns.Count - 1
             lsv.Columns(currentColumn).TextAlign = alignment
         Next
@@ -109,7 +113,7 @@ Public Class frmMain
     End Sub
 #End Region
 #Region "Doubleclick on Form-resize Form if the user dragged it"
-    Private Sub frmMain_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub frmMain_DoubleClick(sender As Object, e As EventArgs) Handles MyBase.DoubleClick
         Size = _formSize
     End Sub
 #End Region
