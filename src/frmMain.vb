@@ -90,7 +90,12 @@ Public Class frmMain
             ' Rows with no group switch group display off; adding a grouped row switches it back
             ' on.
             If cmbGroups.SelectedItem Is "-None-" Or cmbGroups.SelectedIndex = -1 Then
-                lsv.Items.Add(txtColumn1.Text).SubItems.Add(txtColumn2.Text)
+                ' With the hidden column present, ungrouped rows also leave it empty.
+                If _invisibleColumnExists Then
+                    lsv.Items.Add("").SubItems.AddRange({txtColumn1.Text, txtColumn2.Text})
+                Else
+                    lsv.Items.Add(txtColumn1.Text).SubItems.Add(txtColumn2.Text)
+                End If
                 lsv.ShowGroups = False
             Else
                 ' With the hidden column present, the typed texts go into subitems 1 and 2 to line
