@@ -33,8 +33,8 @@ Public Class frmMain
     End Sub
     Private Sub cmdLoad_Click(sender As Object, e As EventArgs) Handles cmdLoad.Click
         Dim OD As New OpenFileDialog
-        ' Computed before loading, so it is 1 if groups already existed and 0 otherwise; every
-        ' loaded header goes in at this one index.
+        ' Computed before loading, so it is 1 if groups already existed and 0 otherwise; the
+        ' loaded headers go in from this index on, in the file's order.
         Dim increment As Integer = If(lsv.Groups.Count > 0, 1, 0)
         Dim errorStr As String = ""
         With OD
@@ -54,6 +54,7 @@ Public Class frmMain
             For currentGroup As Integer = 0 To lsv.Groups.Count - 1
                 If lsv.Groups(currentGroup).Items.Count > 0 Then
                     cmbGroups.Items.Insert(increment, lsv.Groups(currentGroup).Header)
+                    increment += 1
                 End If
             Next
             ' Loaded columns take the alignment the checkbox currently shows.
@@ -62,10 +63,12 @@ Public Class frmMain
             Else
                 AdjustHeaderAlignments(lsv, HorizontalAlignment.Left)
             End If
-            ' A zero-width first column after loading marks the hidden placeholder column. The
-            ' flag is set here and never cleared.
+            ' A zero-width first column after loading marks the hidden placeholder column; a file
+            ' without one clears the flag.
             If lsv.Columns(0).Width = 0 Then
                 _invisibleColumnExists = True
+            Else
+                _invisibleColumnExists = False
             End If
         End If
     End Sub

@@ -122,6 +122,9 @@ Public Class frmMainTests
     <Fact>
     Public Sub HiddenColumn_LoadedAtWidthZero_CannotBeDraggedOpen_RowsGoUnderVisibleColumns()
         Dim fileName As String = Path.Combine(_folder, "hidden.xml")
+        Dim plainFile As String = Path.Combine(_folder, "plain.xml")
+        AddGroup("P")
+        SaveAs(_form, plainFile)
         Using source As New ListView
             source.Columns.Add("", 0)
             source.Columns.Add("Left", 100)
@@ -142,6 +145,13 @@ Public Class frmMainTests
         AddRow("a", "b", "G")
         AddRow("c", "d", "-None-")
         Assert.Equal({"G:|x|y", "G:|a|b", "-:|c|d"}, Rows(_form.lsv))
+        ' A later file without the hidden column turns the mode off again.
+        LoadFrom(_form, plainFile)
+        drag = New ColumnWidthChangingEventArgs(0, 80)
+        onColumnWidthChanging.Invoke(_form.lsv, {drag})
+        Assert.False(drag.Cancel)
+        AddRow("e", "f", "P")
+        Assert.Equal({"P:e|f"}, Rows(_form.lsv))
     End Sub
 
     <Fact>
