@@ -65,11 +65,7 @@ Public Class frmMain
             End If
             ' A zero-width first column after loading marks the hidden placeholder column; a file
             ' without one clears the flag.
-            If lsv.Columns(0).Width = 0 Then
-                _invisibleColumnExists = True
-            Else
-                _invisibleColumnExists = False
-            End If
+            _invisibleColumnExists = lsv.Columns(0).Width = 0
         End If
     End Sub
 #End Region
