@@ -84,7 +84,7 @@ Public Class frmMain
         End If
     End Sub
     Private Sub cmdAddToLsv_Click(sender As Object, e As EventArgs) Handles cmdAddToLsv.Click
-        'Colum 1 and Column 2 are the left and rightmost columns of lsv.
+        'Column 1 and Column 2 are the left and rightmost columns of lsv.
         If Not (txtColumn1.Text.Replace("  ", "").Trim = "" OrElse txtColumn2.Text.Replace("  ", "").Trim = "") Then
             ' Rows with no group switch group display off; adding a grouped row switches it back
             ' on.
